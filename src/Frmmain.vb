@@ -125,7 +125,7 @@ Public Class FrmMain
     Private Sub VerfahrensdatenSetzen()
         ' Anzeige im Hauptfenster
 
-        Text = "LINIV - " & objVerfahren.Nummer
+        Text = "LINIV - " & objVerfahren.Kennung
         txtDateiS.Text = objVerfahren.Streckendatei
         txtDateiP.Text = objVerfahren.PunktdateiPrimaer
         txtDateiPN.Text = objVerfahren.PunktdateiSekundaer
