@@ -53,10 +53,10 @@ Public Module Oberflaeche
     End Function
 
     Private Sub Pruefen(sender As Object, e As EventArgs)
-        beantwortet.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not f.Modal OrElse Not f.Visible OrElse beantwortet.Contains(f) Then Continue For
             beantwortet.Add(f)
+            AddHandler f.VisibleChanged, Sub() If Not f.Visible Then beantwortet.Remove(f)
             Dim text As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If text IsNot Nothing Then Meldungen.Add(f.Text & ": " & CStr(text.GetValue(f)))
             Dim schritt As Action(Of Form) = If(Antworten.Count > 0, Antworten.Dequeue, Antwort(DialogResult.Cancel))
