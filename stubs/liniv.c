@@ -117,7 +117,7 @@ static FILE *schreiben(const char *ini_datei, const char *schluessel)
 
 void L8GROS(int *kg, char *zmsg, int zmsg_laenge, char *zpfna, int zpfna_laenge)
 {
-    char vdatei[LEN], sdatei[LEN], wert[LEN], zeile[LEN], text[LEN];
+    char vdatei[LEN], sdatei[LEN], kdatei[LEN], wert[LEN], zeile[LEN], text[LEN];
     int n = zpfna_laenge < LEN - 1 ? zpfna_laenge : LEN - 1;
     memcpy(vdatei, zpfna, n);
     vdatei[n] = 0;
@@ -131,8 +131,8 @@ void L8GROS(int *kg, char *zmsg, int zmsg_laenge, char *zpfna, int zpfna_laenge)
         meldung(zmsg, zmsg_laenge, "Verfahrensdatei oder Streckendatei nicht gefunden");
         return;
     }
-    ini(vdatei, "Schluessel", "Schluesseldatei", wert);
-    FILE *fk = wert[0] ? fopen(wert, "r") : NULL;
+    ini(vdatei, "Schluessel", "Schluesseldatei", kdatei);
+    FILE *fk = kdatei[0] ? fopen(kdatei, "r") : NULL;
     if (!fk) {
         fclose(fs);
         *kg = 2;
@@ -219,7 +219,7 @@ void L8GROS(int *kg, char *zmsg, int zmsg_laenge, char *zpfna, int zpfna_laenge)
         if (!pkt[i].hatHoehe) { fehler++; if (ffhl) fprintf(ffhl, "Punkt %s: keine Hoehe erreichbar\n", pkt[i].name); }
     }
     if (fprt) {
-        fprintf(fprt, "LINIV - Ergebnisprotokoll\nVerfahrensdatei: %s\nStreckendatei:   %s\n\n", vdatei, sdatei);
+        fprintf(fprt, "LINIV - Ergebnisprotokoll\nVerfahrensdatei: %s\nStreckendatei:   %s\nSchluesseldatei: %s\n\n", vdatei, sdatei, kdatei);
         fprintf(fprt, "Strecken:        %d\nPunkte:          %d\nMessweg gesamt:  %.3f km\n\nBerechnete Hoehen:\n",
                 nstr, nRoutenpunkte, summeS / 1000.0);
     }

@@ -51,6 +51,14 @@ Public MustInherit Class TestBasis
     End Sub
 
     ''' <summary>
+    ''' Öffnet eine Streckendatei (*.s) oder Verfahrensdatei (*.ini) über das Verfahren-Menü.
+    ''' </summary>
+    Protected Sub Oeffnen(ByVal datei As String)
+        Beantworten(Oberflaeche.Datei(datei))
+        Klicken(Function(h) If(datei.EndsWith(".s"), h.TsmiVerfahrenAuswahlS, h.TsmiVerfahrenAuswahlINI))
+    End Sub
+
+    ''' <summary>
     ''' Ein Skript, das seinen Namen und seine Argumente an die Datei aufrufe.txt anhängt.
     ''' </summary>
     Protected Function Programm(ByVal name As String) As String

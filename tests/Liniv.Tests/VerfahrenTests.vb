@@ -13,11 +13,6 @@ Public Class VerfahrenTests
         Return datei
     End Function
 
-    Private Sub Oeffnen(ByVal datei As String)
-        Beantworten(Oberflaeche.Datei(datei))
-        Klicken(Function(h) If(datei.EndsWith(".s"), h.TsmiVerfahrenAuswahlS, h.TsmiVerfahrenAuswahlINI))
-    End Sub
-
     Private Sub AssertAngezeigt(ByVal name As String)
         Ausfuehren(Sub()
                        Assert.Equal("87 12Musterdorf", Hauptfenster.txtVerfahren.Text)
