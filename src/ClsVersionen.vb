@@ -51,7 +51,8 @@ Public Class ClsVersionen
 
     Private Sub NeueVersionAnbieten(ByVal neu As Version)
         If MsgBox("Die neue Version " & neu.ToString & " von LINIV ist verfügbar." & vbCrLf &
-                  "Wollen Sie die Webseite öffnen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "Neue Version") = MsgBoxResult.Yes Then
+                  "Wollen Sie die Webseite öffnen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "Neue Version") = MsgBoxResult.Yes AndAlso
+           Webseite.Length > 0 Then
             Process.Start(Webseite)
         End If
     End Sub

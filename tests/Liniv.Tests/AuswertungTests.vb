@@ -128,16 +128,13 @@ Public Class AuswertungTests
         Vorbereiten(strecken)
         Beantworten(Sub(f)
                         Dim dialog = CType(f, FrmParameter)
-                        Dim klick = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                         Assert.Equal(40, dialog.grd.RowCount)
-                        dialog.grd.CurrentCell = dialog.grd.Item(1, 18)
-                        klick.Invoke(dialog.grd, {New DataGridViewCellEventArgs(1, 18)})
+                        ZeileKlicken(dialog, 18)
                         Assert.Equal(16, dialog.cmbBezeichnung.Items.Count)
                         Assert.Equal("8 = Baden-Württemberg", dialog.cmbBezeichnung.Items(7))
                         Assert.Equal("1 = Schleswig-Holstein", dialog.grd.Item(1, 18).Value)
 
-                        dialog.grd.CurrentCell = dialog.grd.Item(1, 39)
-                        klick.Invoke(dialog.grd, {New DataGridViewCellEventArgs(1, 39)})
+                        ZeileKlicken(dialog, 39)
                         dialog.cmbBezeichnung.SelectedIndex = 0
                         Assert.Equal("0 = DHHN12 - NOR", dialog.grd.Item(1, 39).Value)
                         dialog.cmdStandard.PerformClick()

@@ -77,6 +77,14 @@ Public MustInherit Class TestBasis
         Return ""
     End Function
 
+    ''' <summary>
+    ''' Wählt im Parameterdialog die Zeile, wie ein Klick auf ihre Einstellung.
+    ''' </summary>
+    Protected Shared Sub ZeileKlicken(ByVal dialog As FrmParameter, ByVal zeile As Integer)
+        dialog.grd.CurrentCell = dialog.grd.Item(1, zeile)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialog.grd, {New DataGridViewCellEventArgs(1, zeile)})
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Ausfuehren(Sub()
                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList

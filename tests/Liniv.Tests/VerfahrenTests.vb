@@ -148,8 +148,7 @@ Public Class VerfahrenTests
         Dim dialog = CType(f, FrmParameter)
         Assert.Equal(40, dialog.grd.RowCount)
         ' Zeile des Parameters 3 anklicken und "1 = Normalorthometrische Reduktion" wählen
-        dialog.grd.CurrentCell = dialog.grd.Item(1, 2)
-        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialog.grd, {New DataGridViewCellEventArgs(1, 2)})
+        ZeileKlicken(dialog, 2)
         dialog.cmbBezeichnung.SelectedIndex = 1
         Return dialog
     End Function
