@@ -226,6 +226,7 @@ Partial Class FrmParameter
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoSize = True
         Me.ClientSize = New System.Drawing.Size(592, 447)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.GroupBox2)

@@ -544,6 +544,7 @@ Public Class FrmMain
         If File.Exists(objVerfahren.Streckendatei) Then
             ' Streckendateiimportformular als Dialog anzeigen und Daten übernehmen
             ' Einlesen aus Formular ist innerhalb des Formulars möglich
+            FrmStreckenimport.rtn = -1
             FrmStreckenimport.ShowDialog()
             ' An rtn of -1 from the import dialog leaves the route file untouched.
             If FrmStreckenimport.rtn <> -1 Then

@@ -127,7 +127,7 @@ Public Class VerfahrenTests
         Starten("[Optionen]", "Versionsprüfung=False")
         Oeffnen(strecken)
 
-        For Each import In {New With {.Datei = import1, .Art = 1}, New With {.Datei = import2, .Art = 0}}
+        For Each import In {New With {.Datei = import2, .Art = 0}, New With {.Datei = import1, .Art = 1}}
             Dim auswahl = import
             Beantworten(Sub(f)
                             Dim dialog = CType(f, FrmStreckenimport)
@@ -137,9 +137,12 @@ Public Class VerfahrenTests
                         End Sub)
             Klicken(Function(h) h.TsmiStreckendatenImportieren)
         Next
+        ' Erneut öffnen und ohne Start schließen: die Streckendatei bleibt, wie sie ist
+        Beantworten(Sub(f) f.Close())
+        Klicken(Function(h) h.TsmiStreckendatenImportieren)
 
         Dim lines As String() = File.ReadAllLines(strecken, Latin1)
-        Assert.Equal({Strecke(1, 2, 10), Strecke(2, 3, 20), Strecke(4, 5, 40, "5"), Strecke(7, 8, 70), Marke("-88"),
+        Assert.Equal({Strecke(1, 2, 10), Strecke(2, 3, 20), Strecke(7, 8, 70), Strecke(4, 5, 40, "5"), Marke("-88"),
                       Strecke(3, 4, 30), Strecke(5, 6, 50, "5"), Marke("-99")}, lines.Skip(2))
         Assert.Equal(Kopfzeile("87 12Musterdorf", "Neubau Netz1"), lines(0))
     End Sub
@@ -147,6 +150,10 @@ Public Class VerfahrenTests
     Private Function ParameterAendern(ByVal f As Form) As FrmParameter
         Dim dialog = CType(f, FrmParameter)
         Assert.Equal(40, dialog.grd.RowCount)
+        ' Beide Schaltflächen liegen im sichtbaren Bereich des Dialogs
+        For Each knopf As Button In {dialog.cmdSpeichern, dialog.cmdSchliessen}
+            Assert.True(dialog.ClientRectangle.Contains(dialog.RectangleToClient(knopf.RectangleToScreen(knopf.ClientRectangle))), knopf.Text)
+        Next
         ' Zeile des Parameters 3 anklicken und "1 = Normalorthometrische Reduktion" wählen
         ZeileKlicken(dialog, 2)
         dialog.cmbBezeichnung.SelectedIndex = 1
