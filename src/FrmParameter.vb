@@ -365,7 +365,9 @@ Public Class FrmParameter
 
     Private Sub CmbBezeichnung_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbBezeichnung.SelectedValueChanged
         Try
-            ' A selection index of -1 maps to Wert(0), which is empty.
+            ' A selection index of -1 would map to Wert(0), which is never set, so the cell keeps
+            ' its value.
+            If cmbBezeichnung.SelectedIndex < 0 Then Exit Sub
             grd.CurrentRow.Cells(1).Value = Parameter(grd.CurrentRow.Index + 1).Wert(cmbBezeichnung.SelectedIndex + 1)
         Catch ex As Exception
             ' Falsche Auswahl (errechnet sich bei der Neubelegung der combobox
@@ -380,12 +382,12 @@ Public Class FrmParameter
 
 
     ''' <summary>
-    ''' Writes the cells directly without touching the list, so the list keeps its old selection.
+    ''' Writes the cells directly without touching the list or the current row, so the list keeps
+    ''' its old selection and still belongs to the current row.
     ''' </summary>
     Private Sub CmdStandardAlle_Click(sender As Object, e As EventArgs) Handles cmdStandardAlle.Click
         For intRowCounter As Integer = 1 To 40
-            grd.CurrentCell = grd.Item(1, intRowCounter - 1)
-            grd.CurrentRow.Cells(1).Value = Parameter(intRowCounter).Wert(Parameter(intRowCounter).Norm)
+            grd.Item(1, intRowCounter - 1).Value = Parameter(intRowCounter).Wert(Parameter(intRowCounter).Norm)
         Next
     End Sub
 
@@ -399,11 +401,10 @@ Public Class FrmParameter
         Dim Parameter() As String
 
         For alleParameterCounter As Integer = 1 To 40
-            ' Moving CurrentCell here leaves row 40 current afterwards and does not raise
-            ' CellClick, so the label and list still show the last clicked parameter.
-            grd.CurrentCell = grd.Item(1, alleParameterCounter - 1)
+            ' The cells are read without moving CurrentCell, so the current row still belongs to
+            ' the label and list of the last clicked parameter.
             ' An empty cell gives an empty code, which is written as two spaces.
-            Parameter = grd.CurrentRow.Cells(1).Value.ToString.Split("=".ToCharArray, 2)
+            Parameter = grd.Item(1, alleParameterCounter - 1).Value.ToString.Split("=".ToCharArray, 2)
             ParamZeile += Parameter(0).Trim.PadLeft(2)
         Next
 

@@ -140,13 +140,16 @@ Public Class AuswertungTests
                         dialog.cmdStandard.PerformClick()
                         Assert.Equal("4 = DHHN2016 - NHR", dialog.grd.Item(1, 39).Value)
 
+                        ' Die Liste gehört nach "Alle Standardwerte setzen" weiter zur gewählten Zeile
+                        ZeileKlicken(dialog, 2)
                         dialog.cmdStandardAlle.PerformClick()
                         Assert.Equal("2 = Normalhöhenreduktion", dialog.grd.Item(1, 2).Value)
+                        dialog.cmbBezeichnung.SelectedIndex = 1
                         dialog.cmdSpeichern.PerformClick()
                     End Sub)
         Klicken(Function(h) h.TsmiParameter)
 
-        Assert.Equal(Parameterzeile("2", "0"), File.ReadAllLines(strecken, Latin1)(1))
+        Assert.Equal(Parameterzeile("1", "0"), File.ReadAllLines(strecken, Latin1)(1))
     End Sub
 
 End Class

@@ -170,6 +170,9 @@ Public Class VerfahrenTests
                         Dim dialog = ParameterAendern(f)
                         dialog.cmdSchliessen.PerformClick()
                         Assert.True(dialog.Visible)
+                        ' Nach dem abgebrochenen Schließen gehört die Liste weiter zur Zeile des Parameters 3
+                        dialog.cmbBezeichnung.SelectedIndex = 2
+                        Assert.Equal("2 = Normalhöhenreduktion", dialog.grd.Item(1, 2).Value)
                         dialog.cmdSchliessen.PerformClick()
                     End Sub, Antwort(DialogResult.Cancel), Antwort(DialogResult.OK))
         Klicken(Function(h) h.TsParameter)
