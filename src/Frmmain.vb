@@ -35,9 +35,9 @@ Public Class FrmMain
     ''' </summary>
     Public Function IsUTF8Encoded(ByVal datei As String) As Boolean
 
-        ' The file is opened for reading and writing, so a read-only or locked file throws here,
-        ' outside the Try.
-        Dim stream As New FileStream(datei, FileMode.Open, FileAccess.ReadWrite)
+        ' The file is opened for reading only, so a read-only file or one that another program
+        ' holds open for reading can be checked.
+        Dim stream As New FileStream(datei, FileMode.Open, FileAccess.Read)
         Dim reader As New BinaryReader(stream)
 
         reader.BaseStream.Seek(0, SeekOrigin.Begin)
@@ -238,8 +238,11 @@ Public Class FrmMain
         If DiaOpen.ShowDialog = DialogResult.OK Then
             If File.Exists(DiaOpen.FileName) Then
 
-                objVerfahren.Read(DiaOpen.FileName)
-                VerfahrensdatenSetzen()
+                If objVerfahren.Read(DiaOpen.FileName) = 0 Then
+                    VerfahrensdatenSetzen()
+                Else
+                    MsgBox("Verfahrensdaten nicht gefunden", MsgBoxStyle.Information, "Verfahren öffnen")
+                End If
             End If
         End If
     End Sub
@@ -613,13 +616,12 @@ Public Class FrmMain
                             line8 = linesNew(intI).Substring(45, 10).Replace(" ", "0")
                             line4 = linesNew(intI).Substring(55, 10).Replace(" ", "0")
                             ' Doppelungen suchen
-                            For Each ls8 As String In LstNum8
+                            For Each ls8 As String In LstNum8.Concat(LstNum4)
                                 Dim tmp4 As String = ls8.Substring(45, 10).Replace(" ", "0")
                                 Dim tmp8 As String = ls8.Substring(55, 10).Replace(" ", "0")
                                 ' A record counts as already present when both point numbers
                                 ' match, in either order, so A→B and B→A are taken as the same
-                                ' route. Only records gathered in LstNum8 are compared; records
-                                ' gathered after -88 are not.
+                                ' route. Records gathered before and after -88 are both compared.
                                 If tmp4 = line8 And tmp8 = line4 Then
                                     zugangAbhaengig = True
                                 End If
@@ -812,6 +814,11 @@ Public Class FrmMain
                 ' For an .accdb key database, the keys are exported to db2tmp.txt in the user's
                 ' Documents folder. That text file is then used as the key file.
                 SchluesseldatenbankLesen(fehler, accDatei, tmpDatei)
+                If fehler.Length > 0 Then
+                    Me.Cursor = Cursors.Default
+                    MsgBox(fehler, MsgBoxStyle.Information, "Auswertung")
+                    Exit Sub
+                End If
                 If File.Exists(tmpDatei) AndAlso IsUTF8Encoded(tmpDatei) Then DateikodierungZuAnsi(tmpDatei)
 
                 ' Schlüsseldatei ist die temporäre Datei
@@ -888,8 +895,10 @@ Public Class FrmMain
                     If MsgBox(ls8s & vbCrLf &
                         "Wollen sie eine Schwerewertinterpolation durchführen?", MsgBoxStyle.YesNo, "Auswertung") = MsgBoxResult.Yes Then
                         Schwereinterpolation()
-                        MsgBox("Die Schwerewertinterpolation ist abgeschlossen." & vbCrLf &
-                               "Bitte starten sie die Auswertung.", MsgBoxStyle.Information, "Schwerewertinterpolation")
+                        If File.Exists(FrmOptionen.txtSchwereprogramm.Text) Then
+                            MsgBox("Die Schwerewertinterpolation ist abgeschlossen." & vbCrLf &
+                                   "Bitte starten sie die Auswertung.", MsgBoxStyle.Information, "Schwerewertinterpolation")
+                        End If
                     End If
                 Else
                     ' Wegen MsgBox - Begrenzung Zeilenlänge 132
@@ -916,7 +925,7 @@ Public Class FrmMain
 
     ''' <summary>
     ''' Writes the interpolation settings into section "Schwerin" of the project file and launches
-    ''' the configured program maximised.
+    ''' the configured program maximised and waits until it has ended.
     ''' </summary>
     Private Sub Schwereinterpolation()
 
@@ -954,9 +963,9 @@ Public Class FrmMain
             ' The path is quoted so that blanks survive. "/l" follows the closing quote without a
             ' space.
             prc.Arguments = Chr(34) & objVerfahren.Verfahrensdatei & Chr(34) & "/l"
-            ' Process.Start returns without waiting, so the completion message in the caller
-            ' appears while the program is still running.
-            Process.Start(prc)
+            ' The program is awaited, so the completion message in the caller appears only after it
+            ' has ended.
+            Process.Start(prc).WaitForExit()
         Else
             MsgBox("Schwereinterpolationsprogramm nicht gefunden.", MsgBoxStyle.Information, "Schwerewertinterpolation")
 

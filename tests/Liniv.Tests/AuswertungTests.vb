@@ -23,8 +23,12 @@ Public Class AuswertungTests
 
     <Fact>
     Public Sub AuswertungSchreibtErgebnisseUndFragtVorDemUeberschreiben()
-        Vorbereiten(Netz(Ordner))
-        Klicken(Function(h) h.TsAuswertung)
+        Dim strecken As String = Netz(Ordner)
+        Vorbereiten(strecken)
+        ' Ein anderes Programm hält die Streckendatei zum Lesen offen
+        Using New FileStream(strecken, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Klicken(Function(h) h.TsAuswertung)
+        End Using
 
         Assert.Equal({"Auswertung: Auswertung erfolgreich beendet."}, Meldungen)
         Assert.Equal({"2 101.5000", "3 102.0000", "4 102.2500"}, File.ReadAllLines(Ergebnis(".asp")))

@@ -127,7 +127,8 @@ Public Class VerfahrenTests
         Starten("[Optionen]", "Versionsprüfung=False")
         Oeffnen(strecken)
 
-        For Each import In {New With {.Datei = import2, .Art = 0}, New With {.Datei = import1, .Art = 1}}
+        ' Import1 zweimal: seine Strecken nach -88 werden beim zweiten Mal nicht noch einmal aufgenommen
+        For Each import In {New With {.Datei = import2, .Art = 0}, New With {.Datei = import1, .Art = 1}, New With {.Datei = import1, .Art = 1}}
             Dim auswahl = import
             Beantworten(Sub(f)
                             Dim dialog = CType(f, FrmStreckenimport)
