@@ -798,9 +798,12 @@ Public Class FrmMain
             Dim accDatei As String = ""
             Dim schlDatZeit As String = ""
             ' The key file's write time is taken before any conversion below, because
-            ' DateikodierungZuAnsi rewrites a non-.accdb key file and that would change it.
-            Dim fiSchl As FileInfo = New FileInfo(FrmOptionen.txtSchluesseldatei.Text)
-            schlDatZeit = fiSchl.LastWriteTime.ToString
+            ' DateikodierungZuAnsi rewrites a non-.accdb key file and that would change it. Without
+            ' a key file name there is no time; the evaluation then reports the missing key file.
+            If FrmOptionen.txtSchluesseldatei.Text.Length > 0 Then
+                Dim fiSchl As FileInfo = New FileInfo(FrmOptionen.txtSchluesseldatei.Text)
+                schlDatZeit = fiSchl.LastWriteTime.ToString
+            End If
 
             ' ## Einlesen des Dateinamens der Schlüsseldatei übernommen aus der ini-Datei (neue Datenbank)
             '  Einlesen der Schlüsseldatenbank (accDatei -> tmpDatei)

@@ -71,14 +71,18 @@ Public Class AuswertungTests
     Public Sub FehlerDerAuswertungWerdenGemeldet()
         Dim strecken As String = Verfahren(Ordner, "Netz1", Parameterzeile("0", "0"), {Strecke(1, 2, 100), Strecke(2, 99, 100)},
                                            {"1 1000.0 2000.0 100.0", "2 1100.0 2000.0"})
-        Vorbereiten(strecken, schluessel:=Path.Combine(Ordner, "fehlt.txt"))
+        ' Zuerst ist keine Schlüsseldatei eingestellt, dann eine, die fehlt
+        Vorbereiten(strecken, schluessel:="")
+        Klicken(Function(h) h.TsAuswertung)
+        Ausfuehren(Sub() Liniv.My.MyProject.Forms.FrmOptionen.txtSchluesseldatei.Text = Path.Combine(Ordner, "fehlt.txt"))
         Klicken(Function(h) h.TsAuswertung)
         File.WriteAllText(Path.Combine(Ordner, "fehlt.txt"), "")
         Klicken(Function(h) h.TsAuswertung)
 
-        Assert.Equal(2, Meldungen.Count)
+        Assert.Equal(3, Meldungen.Count)
         Assert.StartsWith("Auswertung: Schluesseldatei nicht gefunden", Meldungen(0))
-        Assert.Contains(Ergebnis(".fhl"), Meldungen(1))
+        Assert.StartsWith("Auswertung: Schluesseldatei nicht gefunden", Meldungen(1))
+        Assert.Contains(Ergebnis(".fhl"), Meldungen(2))
         Assert.Equal({"Punkt 99 fehlt in den Punktdateien"}, File.ReadAllLines(Ergebnis(".fhl")))
     End Sub
 
