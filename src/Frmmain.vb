@@ -328,7 +328,7 @@ Public Class FrmMain
         End If
     End Sub
 
-    Private Sub Netzdedinition_Click(sender As Object, e As EventArgs) Handles TsmiNetzdefinition.Click, TsNetzdefinition.Click
+    Private Sub Netzdefinition_Click(sender As Object, e As EventArgs) Handles TsmiNetzdefinition.Click, TsNetzdefinition.Click
         ' Netzdefinition
 
         FrmNetzdefinition.dateiP = API.objVerfahren.PunktdateiPrimaer
