@@ -22,7 +22,7 @@ Public Class ClsLinivVerfahren
     ''' </summary>
     Public Col As New List(Of String)
 
-    Private ReadOnly latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
+    Private ReadOnly ansi As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
 
     ''' <summary>
     ''' Kennung des Parameters 20 (Punktdaten), Zeichen 38-39 der Parameterzeile.
@@ -95,7 +95,7 @@ Public Class ClsLinivVerfahren
     ''' ihren Namen (Netz1.s: Netz1.p und Netz1.pn).
     ''' </summary>
     Public Sub Open(ByVal datei As String)
-        Dim lines As String() = File.ReadAllLines(datei, latin1)
+        Dim lines As String() = File.ReadAllLines(datei, ansi)
         Dim kopf As String = If(lines.Length > 0, lines(0), "")
 
         Streckendatei = datei
@@ -150,7 +150,7 @@ Public Class ClsLinivVerfahren
     ''' Schreibt Kennung, Bezeichnung und Parameterzeile in die Kopfzeilen der Streckendatei.
     ''' </summary>
     Public Sub ParameterSave()
-        Dim lines As List(Of String) = File.ReadAllLines(Streckendatei, latin1).ToList
+        Dim lines As List(Of String) = File.ReadAllLines(Streckendatei, ansi).ToList
         While lines.Count < 2
             lines.Add("")
         End While
@@ -158,7 +158,7 @@ Public Class ClsLinivVerfahren
         Dim kopf As String = lines(0).PadRight(84)
         lines(0) = Kennung.PadRight(37).Substring(0, 37) & Bezeichnung.PadRight(20).Substring(0, 20) & kopf.Substring(57)
         lines(1) = Parameter
-        File.WriteAllLines(Streckendatei, lines, latin1)
+        File.WriteAllLines(Streckendatei, lines, ansi)
     End Sub
 
 #Region "Verfahrensliste"

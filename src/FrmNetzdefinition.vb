@@ -21,7 +21,7 @@ Public Class FrmNetzdefinition
     ''' schon offen ist.
     ''' </summary>
     Public Shadows Sub Show()
-        Dim latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
+        Dim ansi As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
 
         Punkte.Clear()
         Strecken.Clear()
@@ -32,7 +32,7 @@ Public Class FrmNetzdefinition
                 Exit Sub
             End If
             Me.Text = "Rechennetzbild - " & dateiZEI
-            For Each zeile As String In File.ReadAllLines(dateiZEI, latin1)
+            For Each zeile As String In File.ReadAllLines(dateiZEI, ansi)
                 Dim felder As String() = zeile.Split(" ".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If felder.Length >= 4 AndAlso felder(0) = "P" Then
                     PunktAufnehmen(felder(1), felder(2), felder(3))
@@ -48,14 +48,14 @@ Public Class FrmNetzdefinition
             Me.Text = "Netzdefinition - " & dateiS
             For Each datei As String In {dateiP, dateiPN}
                 If File.Exists(datei) Then
-                    For Each zeile As String In File.ReadAllLines(datei, latin1)
+                    For Each zeile As String In File.ReadAllLines(datei, ansi)
                         Dim felder As String() = zeile.Split(" ".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                         If felder.Length >= 3 Then PunktAufnehmen(felder(0), felder(1), felder(2))
                     Next
                 End If
             Next
             ' Streckensätze ("8" in Spalte 0) bis zur Zeile -99; -77 und -88 sind keine Strecken
-            Dim lines As String() = File.ReadAllLines(dateiS, latin1)
+            Dim lines As String() = File.ReadAllLines(dateiS, ansi)
             For intI As Integer = 2 To lines.Length - 1
                 Dim von As String = Mid(lines(intI), 46, 10)
                 If von = "       -99" Then Exit For

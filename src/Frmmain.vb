@@ -542,7 +542,7 @@ Public Class FrmMain
         ' Streckendatei ergänzen durch Übernahme aus einer anderen Streckendatei
 
         ' Daten im AUsgangszustand Utf8 kodiert. Ein Einlesen kann auch in Utf 8 erfolgen
-        Dim latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
+        Dim ansi As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
 
         If File.Exists(objVerfahren.Streckendatei) Then
             ' Streckendateiimportformular als Dialog anzeigen und Daten übernehmen
@@ -560,10 +560,10 @@ Public Class FrmMain
                 If File.Exists(FrmStreckenimport.datei) Then
 
                     ' Zu bearbeitende Streckendatei zeilenweise einlesen
-                    lines = File.ReadAllLines(objVerfahren.Streckendatei, latin1)
+                    lines = File.ReadAllLines(objVerfahren.Streckendatei, ansi)
 
                     ' Einzulesende Datei (FrmStreckenimport.datei) zeilenweise einlesen
-                    linesNew = File.ReadAllLines(FrmStreckenimport.datei, latin1)
+                    linesNew = File.ReadAllLines(FrmStreckenimport.datei, ansi)
 
                     Dim LstNum8 As New List(Of String)    ' Abgänge
                     Dim LstNum4 As New List(Of String)    ' Zugänge
@@ -677,7 +677,7 @@ Public Class FrmMain
                                 "-99                            %")
 
                     ' Datei schreiben
-                    File.WriteAllLines(objVerfahren.Streckendatei, LstTmp8.ToArray, latin1)
+                    File.WriteAllLines(objVerfahren.Streckendatei, LstTmp8.ToArray, ansi)
 
                 Else
                     MsgBox("Importdatei nicht gefunden", MsgBoxStyle.Information, "Streckendatei importieren")
@@ -697,7 +697,7 @@ Public Class FrmMain
     Private Sub PunktlisteErstellen_Click(sender As Object, e As EventArgs) Handles TsmiPunktlisteErstellen.Click
         ' Punktliste erstellen und ggf. Dateikodierung von Unicode 8 in ANSI (1250) ändern (Muss direkt übertragbar sein)
 
-        Dim latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
+        Dim ansi As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
         Dim lines As String()
         Dim str8 As String = ""
 
@@ -706,7 +706,7 @@ Public Class FrmMain
             Dim LstPunktliste As New List(Of String)
 
             ' Einlesen der Streckendatei
-            lines = File.ReadAllLines(objVerfahren.Streckendatei, latin1)
+            lines = File.ReadAllLines(objVerfahren.Streckendatei, ansi)
 
             ' Neue Tabelle anlegen
             For intI As Integer = 2 To lines.Count - 1
@@ -751,7 +751,7 @@ Public Class FrmMain
 
 
             ' Datei neu schreiben
-            File.WriteAllLines(objVerfahren.Punktliste, LstPunktliste.ToArray, latin1)
+            File.WriteAllLines(objVerfahren.Punktliste, LstPunktliste.ToArray, ansi)
         Else
             MsgBox("Streckendatei nicht gefunden", MsgBoxStyle.Information, "Punktliste erstellen")
         End If
@@ -983,13 +983,13 @@ Public Class FrmMain
     Private Sub DateikodierungZuAnsi(tmpDatei As String)
         ' Datekodierung von Unicode 8 zu ANSI
 
-        Dim latin1 As System.Text.Encoding
+        Dim ansi As System.Text.Encoding
         Dim lines As String()
 
-        latin1 = System.Text.Encoding.GetEncoding(1252)
+        ansi = System.Text.Encoding.GetEncoding(1252)
 
         lines = File.ReadAllLines(tmpDatei)
-        File.WriteAllLines(tmpDatei, lines.ToArray, latin1)
+        File.WriteAllLines(tmpDatei, lines.ToArray, ansi)
 
     End Sub
 

@@ -157,7 +157,7 @@ Public Class AuswertungTests
                     End Sub)
         Klicken(Function(h) h.TsmiParameter)
 
-        Assert.Equal(Parameterzeile("1", "0"), File.ReadAllLines(strecken, Latin1)(1))
+        Assert.Equal(Parameterzeile("1", "0"), File.ReadAllLines(strecken, Ansi)(1))
     End Sub
 
 End Class

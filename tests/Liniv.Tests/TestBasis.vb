@@ -11,7 +11,7 @@ Public MustInherit Class TestBasis
 
     Protected ReadOnly Ordner As String
     Protected Hauptfenster As FrmMain
-    Protected Shared ReadOnly Latin1 As Encoding = Encoding.GetEncoding(1250)
+    Protected Shared ReadOnly Ansi As Encoding = Encoding.GetEncoding(1250)
 
     Protected Sub New()
         Ordner = Path.Combine(Path.GetTempPath, "liniv-test-" & Guid.NewGuid.ToString("N"))

@@ -142,7 +142,7 @@ Public Class VerfahrenTests
         Beantworten(Sub(f) f.Close())
         Klicken(Function(h) h.TsmiStreckendatenImportieren)
 
-        Dim lines As String() = File.ReadAllLines(strecken, Latin1)
+        Dim lines As String() = File.ReadAllLines(strecken, Ansi)
         Assert.Equal({Strecke(1, 2, 10), Strecke(2, 3, 20), Strecke(7, 8, 70), Strecke(4, 5, 40, "5"), Marke("-88"),
                       Strecke(3, 4, 30), Strecke(5, 6, 50, "5"), Marke("-99")}, lines.Skip(2))
         Assert.Equal(Kopfzeile("87 12Musterdorf", "Neubau Netz1"), lines(0))
@@ -178,7 +178,7 @@ Public Class VerfahrenTests
                     End Sub, Antwort(DialogResult.Cancel), Antwort(DialogResult.OK))
         Klicken(Function(h) h.TsParameter)
         Assert.Equal(2, Meldungen.Count)
-        Assert.Equal(Parameterzeile("0", "0"), File.ReadAllLines(strecken, Latin1)(1))
+        Assert.Equal(Parameterzeile("0", "0"), File.ReadAllLines(strecken, Ansi)(1))
 
         Beantworten(Sub(f)
                         Dim dialog = ParameterAendern(f)
@@ -188,7 +188,7 @@ Public Class VerfahrenTests
                     End Sub)
         Klicken(Function(h) h.TsmiParameter)
 
-        Dim lines As String() = File.ReadAllLines(strecken, Latin1)
+        Dim lines As String() = File.ReadAllLines(strecken, Ansi)
         Assert.Equal(Parameterzeile("1", "0"), lines(1))
         Assert.Equal(Kopfzeile("88 07Neudorf", "Umbau"), lines(0))
         Assert.Equal(Strecke(1, 2, 150000), lines(2))
