@@ -555,7 +555,7 @@ Public Class FrmMain
 
                 Dim lines As String()
                 Dim linesNew As String()
-                Dim line4, line8 As String
+                Dim von, nach As String
 
                 If File.Exists(FrmStreckenimport.datei) Then
 
@@ -565,13 +565,13 @@ Public Class FrmMain
                     ' Einzulesende Datei (FrmStreckenimport.datei) zeilenweise einlesen
                     linesNew = File.ReadAllLines(FrmStreckenimport.datei, ansi)
 
-                    Dim LstNum8 As New List(Of String)    ' Abgänge
-                    Dim LstNum4 As New List(Of String)    ' Zugänge
-                    Dim LstTmp8 As New List(Of String)
+                    Dim LstAbgaenge As New List(Of String)    ' Abgänge
+                    Dim LstZugaenge As New List(Of String)    ' Zugänge
+                    Dim LstStreckendatei As New List(Of String)
 
                     ' Liste der VERFAHRENSABGÄNGE initialisieren
-                    Dim isVerfahrensAbgangEintrag As Boolean = False   ' Flag, solange -88 nicht erreicht
-                    Dim zugangAbhaengig As Boolean = False
+                    Dim isVerfahrensZugangEintrag As Boolean = False   ' Flag, solange -88 nicht erreicht
+                    Dim isDoppelt As Boolean = False
 
                     ' Schleife über alle Kennzeichen in Abgangsübernahme
                     For intI As Integer = 2 To lines.Count - 1
@@ -579,79 +579,79 @@ Public Class FrmMain
                         ' field, so every line from index 2 up to the -99 line must be at least 55
                         ' characters long. -99 ends the scan, and lines after it are not carried
                         ' into the rewritten file.
-                        If lines(intI).ToString.Substring(52, 3) = "-99" Then
+                        If lines(intI).Substring(52, 3) = "-99" Then
                             Exit For
                         End If
-                        ' From the -88 line on, records go into LstNum4, which is written after
+                        ' From the -88 line on, records go into LstZugaenge, which is written after
                         ' the -88 line of the merged file.
-                        If lines(intI).ToString.Substring(52, 3) = "-88" Then
-                            isVerfahrensAbgangEintrag = True
+                        If lines(intI).Substring(52, 3) = "-88" Then
+                            isVerfahrensZugangEintrag = True
                         End If
-                        If lines(intI).ToString.Substring(0, 1) = "8" Then
-                            If isVerfahrensAbgangEintrag Then
-                                LstNum4.Add(lines(intI).ToString)
+                        If lines(intI).Substring(0, 1) = "8" Then
+                            If isVerfahrensZugangEintrag Then
+                                LstZugaenge.Add(lines(intI))
                             Else
-                                LstNum8.Add(lines(intI).ToString)
+                                LstAbgaenge.Add(lines(intI))
                             End If
                         End If
                     Next intI
 
                     ' Liste der VERFAHRENSZUGÄNGE überprüfen (doppelte Abgänge bzw. Zugänge aussondern)
                     ' Zugänge initialisieren
-                    isVerfahrensAbgangEintrag = False   ' Flag, solange -88 nicht erreicht
+                    isVerfahrensZugangEintrag = False   ' Flag, solange -88 nicht erreicht
 
                     ' Schleife über alle Kennzeichen in Zugänge
                     For intI As Integer = 2 To linesNew.Count - 1
-                        If linesNew(intI).ToString.Substring(52, 3) = "-99" Then
+                        If linesNew(intI).Substring(52, 3) = "-99" Then
                             Exit For
                         End If
-                        If linesNew(intI).ToString.Substring(52, 3) = "-88" Then
-                            isVerfahrensAbgangEintrag = True
+                        If linesNew(intI).Substring(52, 3) = "-88" Then
+                            isVerfahrensZugangEintrag = True
                         End If
-                        If linesNew(intI).ToString.Substring(0, 1) = "8" Then
-                            zugangAbhaengig = False
+                        If linesNew(intI).Substring(0, 1) = "8" Then
+                            isDoppelt = False
                             ' Point numbers sit in two 10-character fields at columns 45 and 55.
                             ' Blanks become zeros before comparing, so "     12345" and
                             ' "0000012345" match.
-                            line8 = linesNew(intI).Substring(45, 10).Replace(" ", "0")
-                            line4 = linesNew(intI).Substring(55, 10).Replace(" ", "0")
+                            von = linesNew(intI).Substring(45, 10).Replace(" ", "0")
+                            nach = linesNew(intI).Substring(55, 10).Replace(" ", "0")
                             ' Doppelungen suchen
-                            For Each ls8 As String In LstNum8.Concat(LstNum4)
-                                Dim tmp4 As String = ls8.Substring(45, 10).Replace(" ", "0")
-                                Dim tmp8 As String = ls8.Substring(55, 10).Replace(" ", "0")
+                            For Each satz As String In LstAbgaenge.Concat(LstZugaenge)
+                                Dim vonListe As String = satz.Substring(45, 10).Replace(" ", "0")
+                                Dim nachListe As String = satz.Substring(55, 10).Replace(" ", "0")
                                 ' A record counts as already present when both point numbers
                                 ' match, in either order, so A→B and B→A are taken as the same
                                 ' route. Records gathered before and after -88 are both compared.
-                                If tmp4 = line8 And tmp8 = line4 Then
-                                    zugangAbhaengig = True
+                                If vonListe = von And nachListe = nach Then
+                                    isDoppelt = True
                                 End If
-                                If tmp4 = line4 And tmp8 = line8 Then
-                                    zugangAbhaengig = True
+                                If vonListe = nach And nachListe = von Then
+                                    isDoppelt = True
                                 End If
-                            Next ls8
-                            If zugangAbhaengig = False Then
+                            Next satz
+                            If isDoppelt = False Then
                                 ' sonst Aufnahme des Satzes
-                                If isVerfahrensAbgangEintrag Then
+                                If isVerfahrensZugangEintrag Then
                                     If FrmStreckenimport.adm.Length = 0 Then
-                                        LstNum4.Add(linesNew(intI).ToString)
+                                        LstZugaenge.Add(linesNew(intI))
                                     Else
                                         ' Index 36 of the record is replaced by the text in adm,
                                         ' and characters 37 to 83 follow it. The record must
                                         ' therefore be at least 84 characters long, and anything
                                         ' after index 83 is dropped. Example: with adm "X", the
                                         ' record keeps indices 0–35, then "X", then indices 37–83.
-                                        LstNum4.Add(linesNew(intI).ToString.Substring(0, 36) &
+                                        LstZugaenge.Add(linesNew(intI).Substring(0, 36) &
                                                 FrmStreckenimport.adm &
-                                                linesNew(intI).ToString.Substring(37, 47))
+                                                linesNew(intI).Substring(37, 47))
                                     End If
                                 Else
                                     If FrmStreckenimport.adm.Length = 0 Then
-                                        LstNum8.Add(linesNew(intI).ToString)
+                                        LstAbgaenge.Add(linesNew(intI))
                                     Else
                                         ' Same splice as above, for records before the -88 line.
-                                        LstNum8.Add(linesNew(intI).ToString.Substring(0, 36) &
+                                        LstAbgaenge.Add(linesNew(intI).Substring(0, 36) &
                                                 FrmStreckenimport.adm &
-                                                linesNew(intI).ToString.Substring(37, 47))
+                                                linesNew(intI).Substring(37, 47))
                                     End If
                                 End If
                             End If
@@ -661,23 +661,23 @@ Public Class FrmMain
                     Next intI
 
                     ' Neue Streckendatei zusammenstellen (Kopfzeilen, Abgänge, -88, Zugänge, -99)
-                    LstTmp8.Add(lines(0).ToString)      ' nicht mehr in Unicode umwandeln!
-                    LstTmp8.Add(lines(1).ToString)
-                    For Each ls8 In LstNum8
-                        LstTmp8.Add(ls8)
-                    Next ls8
+                    LstStreckendatei.Add(lines(0))      ' nicht mehr in Unicode umwandeln!
+                    LstStreckendatei.Add(lines(1))
+                    For Each satz In LstAbgaenge
+                        LstStreckendatei.Add(satz)
+                    Next satz
                     ' 52 blanks put "-88" at columns 52–54, where the scanning loops look for it.
-                    LstTmp8.Add("                                                    " &
+                    LstStreckendatei.Add("                                                    " &
                                 "-88                            %")
-                    For Each ls4 In LstNum4
-                        LstTmp8.Add(ls4)
-                    Next ls4
+                    For Each satz In LstZugaenge
+                        LstStreckendatei.Add(satz)
+                    Next satz
 
-                    LstTmp8.Add("                                                    " &
+                    LstStreckendatei.Add("                                                    " &
                                 "-99                            %")
 
                     ' Datei schreiben
-                    File.WriteAllLines(objVerfahren.Streckendatei, LstTmp8.ToArray, ansi)
+                    File.WriteAllLines(objVerfahren.Streckendatei, LstStreckendatei.ToArray, ansi)
 
                 Else
                     MsgBox("Importdatei nicht gefunden", MsgBoxStyle.Information, "Streckendatei importieren")
