@@ -699,7 +699,7 @@ Public Class FrmMain
 
         Dim ansi As System.Text.Encoding = System.Text.Encoding.GetEncoding(1250)
         Dim lines As String()
-        Dim str8 As String = ""
+        Dim punktnummer As String = ""
 
         If File.Exists(objVerfahren.Streckendatei) Then
 
@@ -714,36 +714,36 @@ Public Class FrmMain
                 ' nur Streckenzeilen
                 If lines(intI).Substring(0, 1) = "8" Then
 
-                    ' m8 = "       -77" (Fiktive Höhe) oder "       -88" (3-Kilometer-Punkte) oder "       -99" (Kennzeichen Liste)
-                    str8 = lines(intI).Substring(45, 10)
+                    ' punktnummer = "       -77" (Fiktive Höhe) oder "       -88" (3-Kilometer-Punkte) oder "       -99" (Kennzeichen Liste)
+                    punktnummer = lines(intI).Substring(45, 10)
 
-                    ' m8 = "       -77" (Fiktive Höhe) --- nicht aufnehmen in Punkteliste
-                    If str8 = "       -77" Then
+                    ' punktnummer = "       -77" (Fiktive Höhe) --- nicht aufnehmen in Punkteliste
+                    If punktnummer = "       -77" Then
                         Continue For
                     End If
 
-                    ' m8 = "       -88" (3-Kilometer-Punkte) --- nicht aufnehmen in Punkteliste
-                    If str8 = "       -88" Then
+                    ' punktnummer = "       -88" (3-Kilometer-Punkte) --- nicht aufnehmen in Punkteliste
+                    If punktnummer = "       -88" Then
                         Continue For
                     End If
 
-                    ' m8 = "       -99" (Optional) (Beendung der Liste der Verfahrensdaten in der Streckendatei)
-                    If str8 = "       -99" Then
+                    ' punktnummer = "       -99" (Optional) (Beendung der Liste der Verfahrensdaten in der Streckendatei)
+                    If punktnummer = "       -99" Then
                         Exit For
                     End If
 
                     ' Blanks become zeros, giving the same padded form used by the import
                     ' comparison, e.g. "     12345" becomes "0000012345".
-                    str8 = str8.Replace(" ", "0")
+                    punktnummer = punktnummer.Replace(" ", "0")
                     ' A number used by several routes is listed only once.
-                    If LstPunktliste.IndexOf(str8) < 0 Then
-                        LstPunktliste.Add(str8)
+                    If LstPunktliste.IndexOf(punktnummer) < 0 Then
+                        LstPunktliste.Add(punktnummer)
                     End If
 
-                    str8 = lines(intI).Substring(55, 10)
-                    str8 = str8.Replace(" ", "0")
-                    If LstPunktliste.IndexOf(str8) < 0 Then
-                        LstPunktliste.Add(str8)
+                    punktnummer = lines(intI).Substring(55, 10)
+                    punktnummer = punktnummer.Replace(" ", "0")
+                    If LstPunktliste.IndexOf(punktnummer) < 0 Then
+                        LstPunktliste.Add(punktnummer)
                     End If
 
                 End If
