@@ -801,8 +801,7 @@ Public Class FrmMain
             ' DateikodierungZuAnsi rewrites a non-.accdb key file and that would change it. Without
             ' a key file name there is no time; the evaluation then reports the missing key file.
             If FrmOptionen.txtSchluesseldatei.Text.Length > 0 Then
-                Dim fiSchl As FileInfo = New FileInfo(FrmOptionen.txtSchluesseldatei.Text)
-                schlDatZeit = fiSchl.LastWriteTime.ToString
+                schlDatZeit = New FileInfo(FrmOptionen.txtSchluesseldatei.Text).LastWriteTime.ToString
             End If
 
             ' ## Einlesen des Dateinamens der Schlüsseldatei übernommen aus der ini-Datei (neue Datenbank)
@@ -854,7 +853,7 @@ Public Class FrmMain
 
             ' Auswertung initialisieren
             ' fehlercode - mit Wert 0 initialisiert, wird von L8GROS() neu gesetzt
-            ' fehler - String; Wert ist mit 528 Zeichen initialisiert, werden von L8GROS() überschrieben
+            ' meldung - String; Wert ist mit 528 Zeichen initialisiert, werden von L8GROS() überschrieben
             ' ls8Gros - Flag Auswertung, wird hier nicht gesetzt
 
             ' Übergabe des Anhängers für die Ergebnisdateinamen
@@ -862,23 +861,19 @@ Public Class FrmMain
             ' zur Erzeugung der Namen der Ergebnisdateien
             ' Die Ergebnisdateinamen werden in den Feldern Fehlerdatei usw. hinterlegt
             ' Die erzeugten Namen werden in das Feld Ausgabeverzeichnis gesetzt
-            Dim vResultat As String
+            Dim verfahrenspfad As String
             ' The project file path is padded with 256 blanks so that L8GROS has room to write
-            ' into the same string. Its length is passed separately in lenvRes.
-            vResultat = objVerfahren.Verfahrensdatei & Space(256)
-            Dim lenvRes As Integer
-            lenvRes = vResultat.Length
+            ' into the same string. Its length is passed separately.
+            verfahrenspfad = objVerfahren.Verfahrensdatei & Space(256)
 
-            Dim ls8s As String
-            Dim levPU As Integer
+            Dim meldung As String
             fehlercode = 0
             ' 528 blanks give L8GROS a fixed buffer for its message text. 528 = 4 × 132, matching
             ' the four display lines split below.
-            ls8s = Space(528)
-            levPU = ls8s.Length
+            meldung = Space(528)
 
             ' Einbinden der Auswertung
-            L8GROS(fehlercode, ls8s, levPU, vResultat, lenvRes)
+            L8GROS(fehlercode, meldung, meldung.Length, verfahrenspfad, verfahrenspfad.Length)
 
             ' Wenn accdb-Datei: temporäre Datei löschen
             If Path.GetExtension(FrmOptionen.txtSchluesseldatei.Text).ToLower = ".accdb" Then
@@ -895,7 +890,7 @@ Public Class FrmMain
                 ' Code 40 offers gravity interpolation instead of showing the message as an error.
                 ' The computation has to be started again afterwards.
                 If fehlercode = 40 Then
-                    If MsgBox(ls8s & vbCrLf &
+                    If MsgBox(meldung & vbCrLf &
                         "Wollen sie eine Schwerewertinterpolation durchführen?", MsgBoxStyle.YesNo, "Auswertung") = MsgBoxResult.Yes Then
                         Schwereinterpolation()
                         If File.Exists(FrmOptionen.txtSchwereprogramm.Text) Then
@@ -906,12 +901,12 @@ Public Class FrmMain
                 Else
                     ' Wegen MsgBox - Begrenzung Zeilenlänge 132
                     ' Ergebnis: Satz (Lev Gr OS) * 4
-                    ls8s = ls8s.Substring(0, 132) & vbCrLf &
-                            ls8s.Substring(132, 132) & vbCrLf &
-                            ls8s.Substring(264, 132) & vbCrLf &
-                            ls8s.Substring(396, 132)
+                    meldung = meldung.Substring(0, 132) & vbCrLf &
+                            meldung.Substring(132, 132) & vbCrLf &
+                            meldung.Substring(264, 132) & vbCrLf &
+                            meldung.Substring(396, 132)
 
-                    MsgBox(ls8s, MsgBoxStyle.Information, "Auswertung")
+                    MsgBox(meldung, MsgBoxStyle.Information, "Auswertung")
 
                 End If
             End If
