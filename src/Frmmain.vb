@@ -46,8 +46,7 @@ Public Class FrmMain
             ' Any exception while reading ends the scan, and the method then returns False. Reader
             ' and stream are closed on both return paths.
             While reader.PeekChar() <> -1
-                Dim b1 As Byte = reader.ReadByte()
-                If b1 = &HC3 Then
+                If reader.ReadByte() = &HC3 Then
                     reader.Close()
                     stream.Close()
                     Return True
@@ -677,7 +676,7 @@ Public Class FrmMain
                                 "-99                            %")
 
                     ' Datei schreiben
-                    File.WriteAllLines(objVerfahren.Streckendatei, LstStreckendatei.ToArray, ansi)
+                    File.WriteAllLines(objVerfahren.Streckendatei, LstStreckendatei, ansi)
 
                 Else
                     MsgBox("Importdatei nicht gefunden", MsgBoxStyle.Information, "Streckendatei importieren")
@@ -751,7 +750,7 @@ Public Class FrmMain
 
 
             ' Datei neu schreiben
-            File.WriteAllLines(objVerfahren.Punktliste, LstPunktliste.ToArray, ansi)
+            File.WriteAllLines(objVerfahren.Punktliste, LstPunktliste, ansi)
         Else
             MsgBox("Streckendatei nicht gefunden", MsgBoxStyle.Information, "Punktliste erstellen")
         End If
@@ -960,7 +959,7 @@ Public Class FrmMain
             prc.FileName = FrmOptionen.txtSchwereprogramm.Text
             ' The path is quoted so that blanks survive. "/l" follows the closing quote without a
             ' space.
-            prc.Arguments = Chr(34) & objVerfahren.Verfahrensdatei & Chr(34) & "/l"
+            prc.Arguments = ControlChars.Quote & objVerfahren.Verfahrensdatei & ControlChars.Quote & "/l"
             ' The program is awaited, so the completion message in the caller appears only after it
             ' has ended.
             Process.Start(prc).WaitForExit()
@@ -984,7 +983,7 @@ Public Class FrmMain
         ansi = System.Text.Encoding.GetEncoding(1252)
 
         lines = File.ReadAllLines(tmpDatei)
-        File.WriteAllLines(tmpDatei, lines.ToArray, ansi)
+        File.WriteAllLines(tmpDatei, lines, ansi)
 
     End Sub
 
