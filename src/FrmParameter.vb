@@ -45,10 +45,10 @@ Public Class FrmParameter
             ' contiguous: for parameter 8 code 7 is Wert(6). If no code matches, the cell stays
             ' empty.
             For j = 1 To Parameter(i).Wert.Count - 1
-                Dim ParameterNummer As Integer
+                Dim kennung As Integer
                 ' Every entry must begin with an integer before "="; a failure here is not caught.
-                ParameterNummer = CType(Parameter(i).Wert(j).Split("=".ToCharArray, 2)(0), Integer)
-                If ParameterNummer = aktKennung Then aktParamZeile = Parameter(i).Wert(j)
+                kennung = CType(Parameter(i).Wert(j).Split("=".ToCharArray, 2)(0), Integer)
+                If kennung = aktKennung Then aktParamZeile = Parameter(i).Wert(j)
             Next
 
             grd.Rows.Add(Parameter(i).Titel, aktParamZeile)
@@ -186,7 +186,7 @@ Public Class FrmParameter
         Parameter(19).Titel = "19. Länder- /Institutsname"
         Parameter(19).Norm = 1
 
-        Dim i, CountLaender, LandID As Integer
+        Dim i, CountLaender, lrtn As Integer
         Dim LaenderText As String = ""
 
         API.GetAnzahlLaender(CountLaender)
@@ -200,7 +200,7 @@ Public Class FrmParameter
         API.GetLaenderkennungen(LaenderID(0))
         For i = 0 To CountLaender - 1
             LaenderText = Space(255)
-            API.GetInfoLand(LaenderID(i), LaenderText, LandID)
+            API.GetInfoLand(LaenderID(i), LaenderText, lrtn)
             LaenderText = LaenderText.Trim
             ' The limit of 2 keeps names containing commas whole; each line needs at least one
             ' comma, or LaenderFields(1) fails.
@@ -398,14 +398,14 @@ Public Class FrmParameter
     ''' </summary>
     Private Function GetParameter() As String
         Dim ParamZeile As String = ""
-        Dim Parameter() As String
+        Dim felder() As String
 
         For alleParameterCounter As Integer = 1 To 40
             ' The cells are read without moving CurrentCell, so the current row still belongs to
             ' the label and list of the last clicked parameter.
             ' An empty cell gives an empty code, which is written as two spaces.
-            Parameter = grd.Item(1, alleParameterCounter - 1).Value.ToString.Split("=".ToCharArray, 2)
-            ParamZeile += Parameter(0).Trim.PadLeft(2)
+            felder = grd.Item(1, alleParameterCounter - 1).Value.ToString.Split("=".ToCharArray, 2)
+            ParamZeile += felder(0).Trim.PadLeft(2)
         Next
 
         ParamZeile += "   %"
