@@ -974,7 +974,7 @@ Public Class FrmMain
     ''' byte order mark says otherwise) and written back as code page 1252. Characters without a
     ''' 1252 code become "?". Afterwards every line ends with CR LF, including the last.
     ''' </summary>
-    Private Sub DateikodierungZuAnsi(tmpDatei As String)
+    Private Sub DateikodierungZuAnsi(datei As String)
         ' Datekodierung von Unicode 8 zu ANSI
 
         Dim ansi As System.Text.Encoding
@@ -982,8 +982,8 @@ Public Class FrmMain
 
         ansi = System.Text.Encoding.GetEncoding(1252)
 
-        lines = File.ReadAllLines(tmpDatei)
-        File.WriteAllLines(tmpDatei, lines, ansi)
+        lines = File.ReadAllLines(datei)
+        File.WriteAllLines(datei, lines, ansi)
 
     End Sub
 
